@@ -110,6 +110,52 @@ Public Class frmColEdit
             End If
         End With
     End Sub
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Dim i As Integer
+        Dim j As Integer
+        Dim orgIdx(ListBox1.Items.Count - 1) As Integer
+        Dim newAttr(ListBox1.Items.Count - 1) As Form2.sAttributes
+        Dim orgCols As New List(Of DataGridViewColumn)
+        Dim col As DataGridViewTextBoxColumn
+
+        If ItemsInfo Is Nothing Then ReDim ItemsInfo(-1)
+        ' 元の列は全て削除扱いにしてから、リストに残っているものを 1 つずつ戻す。
+        For j = 0 To ItemsInfo.Length - 1
+            ItemsInfo(j).blDeleted = True
+            orgCols.Add(pForm.DataGridView1.Columns(ItemsInfo(j).OrgIndex))
+        Next
+        For i = 0 To ListBox1.Items.Count - 1
+            orgIdx(i) = -1
+            For j = 0 To ItemsInfo.Length - 1
+                If ItemsInfo(j).blDeleted And ItemsInfo(j).Name = ListBox1.Items(i) Then
+                    ItemsInfo(j).blDeleted = False
+                    orgIdx(i) = ItemsInfo(j).OrgIndex
+                    Exit For
+                End If
+            Next
+        Next
+
+        ' リストの順に列を作り直し、元の列のデータを移してから元の列を外す。
+        With pForm.DataGridView1
+            For i = 0 To ListBox1.Items.Count - 1
+                col = New DataGridViewTextBoxColumn
+                col.HeaderText = ListBox1.Items(i)
+                .Columns.Add(col)
+                If orgIdx(i) >= 0 Then
+                    newAttr(i) = pForm.Attributes(orgIdx(i))
+                    For Each row As DataGridViewRow In .Rows
+                        If Not row.IsNewRow Then row.Cells(col.Index).Value = row.Cells(orgCols(orgIdx(i)).Index).Value
+                    Next
+                End If
+            Next
+            For Each orgCol As DataGridViewColumn In orgCols
+                .Columns.Remove(orgCol)
+            Next
+        End With
+        pForm.Attributes = newAttr
+        pForm.blChanged = True
+        Me.Close()
+    End Sub
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
