@@ -88,4 +88,17 @@ Public Class Form2
 
 
     End Sub
+
+    Private Sub Form2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        ' Mono's DataGridView deletes a selected row on Delete without raising UserDeletingRow, so
+        ' the row is deleted here, after the same question.
+        If e.KeyCode = Keys.Delete And DataGridView1.SelectedRows.Count > 0 And Not DataGridView1.IsCurrentCellInEditMode Then
+            Dim row As DataGridViewRow = DataGridView1.SelectedRows(0)
+            Dim ce As New DataGridViewRowCancelEventArgs(row)
+            e.Handled = True
+            If row.IsNewRow Then Exit Sub
+            DataGridView1_UserDeletingRow(DataGridView1, ce)
+            If Not ce.Cancel Then DataGridView1.Rows.Remove(row)
+        End If
+    End Sub
 End Class

@@ -17,6 +17,12 @@ Module TestHelpers
 
     ''' <summary>Shows a new main window as the program does, with these command-line arguments.</summary>
     Public Function StartMain(ParamArray args As String()) As CSViewEdit.Form1
+        With CSViewEdit.My.Settings
+            .IsFirstRowTitle = True
+            .RecOrderAsDsp = True
+            .RecentFilesNum = 5
+            .RecentFiles = Nothing
+        End With
         GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
             .SetValue(CSViewEdit.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(args), Nothing)
         Dim main As New CSViewEdit.Form1
@@ -39,6 +45,7 @@ Module TestHelpers
     Public Function Answering(ByVal action As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
@@ -47,7 +54,16 @@ Module TestHelpers
                 handled.Add(f)
                 seen.Add(f.Text & "|" & String.Join("|", f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
                                                        .Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(f))))
-                If seen.Count <= answers.Length Then answers(seen.Count - 1)(f) Else f.Close()
+                Dim answer As Action(Of Form) = If(seen.Count <= answers.Length, answers(seen.Count - 1), Sub(x) x.Close())
+                ' Answered after the tick, so that a dialog the answer opens is answered too.
+                f.BeginInvoke(Sub()
+                                  Try
+                                      answer(f)
+                                  Catch ex As Exception
+                                      failure = If(failure, ex)
+                                      f.Close()
+                                  End Try
+                              End Sub)
             End Sub
         timer.Start()
         Try
@@ -55,6 +71,7 @@ Module TestHelpers
         Finally
             timer.Dispose()
         End Try
+        If failure IsNot Nothing Then Throw New Exception("An answer to a dialog failed", failure)
         Return seen
     End Function
 
@@ -70,6 +87,12 @@ Module TestHelpers
                    Click("OK")(f)
                End Sub
     End Function
+
+    ''' <summary>Sends a key press to the control's window procedure, as the keyboard does.</summary>
+    Public Sub PressKey(ByVal c As Control, ByVal key As Keys)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(c, New Object() {Message.Create(c.Handle, &H100, New IntPtr(key), IntPtr.Zero)})
+    End Sub
 
     Public Function Controls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
