@@ -1,12 +1,7 @@
 Imports Microsoft.Win32
 
 Public Class DialogTests
-    Implements IDisposable
-    Private ReadOnly main As CSViewEdit.Form1 = StartMain()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
-    End Sub
+    Inherits MainWindowTests
 
     Private Function Headers(ByVal frm As CSViewEdit.Form2) As IEnumerable(Of String)
         Return frm.DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)

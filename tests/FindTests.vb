@@ -1,11 +1,6 @@
 Public Class FindTests
-    Implements IDisposable
-    Private ReadOnly main As CSViewEdit.Form1 = StartMain()
+    Inherits MainWindowTests
     Private ReadOnly frm As CSViewEdit.Form2 = OpenSample(main, ShiftJis)
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
-    End Sub
 
     Private Function OpenFind(ByVal item As ToolStripMenuItem, ByVal key As String) As CSViewEdit.frmFind
         item.PerformClick()

@@ -1,10 +1,5 @@
 Public Class OpenSaveTests
-    Implements IDisposable
-    Private ReadOnly main As CSViewEdit.Form1 = StartMain()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
-    End Sub
+    Inherits MainWindowTests
 
     Private Function DataRows(ByVal frm As CSViewEdit.Form2) As IEnumerable(Of DataGridViewRow)
         Return frm.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)

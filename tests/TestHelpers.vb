@@ -102,3 +102,13 @@ Module TestHelpers
         Return Controls(f).OfType(Of Button)
     End Function
 End Module
+
+''' <summary>Tests that each run in a new main window, disposed of afterwards.</summary>
+Public MustInherit Class MainWindowTests
+    Implements IDisposable
+    Protected ReadOnly main As CSViewEdit.Form1 = StartMain()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        main.Dispose()
+    End Sub
+End Class
