@@ -76,9 +76,10 @@ Public Class frmColEdit
         Dim strInst As String
 
         strInst = InputBox("列名を設定してください。", "列追加")
+        If strInst = "" Then Exit Sub
 
-        ' Inserts just after the selection, so an item selected at index 2 puts the new one at 3;
-        ' with nothing selected it appends.
+        ' Cancel or an empty name adds nothing. Otherwise the name goes just after the selection,
+        ' so an item selected at index 2 puts the new one at 3; with nothing selected it appends.
         If Not ListBox1.SelectedIndex < 0 Then
             ListBox1.Items.Insert(ListBox1.SelectedIndex + 1, strInst)
         Else

@@ -48,6 +48,7 @@ Public Class frmSetting
             If name = "default" Then
                 chkExtention.Checked = False
             End If
+            key.Close()
         End If
 
         ' Set last so that the CheckedChanged events raised while restoring saved values above
@@ -93,7 +94,12 @@ Public Class frmSetting
         End With
 
         If chkExtention.Checked Then
-            SetExtentionBind(True)
+            ' Writing the association needs rights that a user may lack; the settings above are kept.
+            Try
+                SetExtentionBind(True)
+            Catch ex As Exception
+                MsgBox("拡張子の関連付けができませんでした。" + vbCrLf + ex.Message, MsgBoxStyle.Exclamation)
+            End Try
         Else
             SetExtentionBind(False)
         End If
@@ -129,11 +135,13 @@ Public Class frmSetting
             End If
             key = Registry.ClassesRoot.CreateSubKey(fileType)
             key.SetValue("", description)
+            key.Close()
 
             'ファイルタイプに動詞を追加
-            key = key.CreateSubKey("shell\" + verb)
+            key = Registry.ClassesRoot.CreateSubKey(fileType & "\shell\" + verb)
             key.SetValue("", verbName)
-            key = key.CreateSubKey("command")
+            key.Close()
+            key = Registry.ClassesRoot.CreateSubKey(fileType & "\shell\" + verb & "\command")
             key.SetValue("", applicationPath)
             key.Close()
 
@@ -145,9 +153,12 @@ Public Class frmSetting
         Else
             ' .csvの関連付けを解除する。
             Try
-                ' Any failure ends the release quietly; a throw here also leaves the fileType key
-                ' in place.
-                Registry.ClassesRoot.DeleteSubKeyTree(extension)
+                ' Only what this application wrote goes: the shared extension key loses its default
+                ' value if that names fileType, and keeps what other programs registered there.
+                ' Any failure ends the release quietly.
+                Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(extension, True)
+                    If key IsNot Nothing AndAlso fileType.Equals(key.GetValue("")) Then key.DeleteValue("")
+                End Using
                 Registry.ClassesRoot.DeleteSubKeyTree(fileType)
             Catch ex As Exception
                 Return

@@ -19,13 +19,14 @@ Public Class DialogTests
                                  dlg.btnAdd.PerformClick()
                                  dlg.ListBox1.SelectedIndex = 3
                                  dlg.btnDel.PerformClick()
+                                 dlg.btnAdd.PerformClick()
                                  Controls(dlg).OfType(Of Button).Single(Function(b) b.Name = button).PerformClick()
                              End Sub
-        Answering(Sub() main.列の編集CToolStripMenuItem.PerformClick(), edit("btnCancel"), Typed("メモ"))
+        Answering(Sub() main.列の編集CToolStripMenuItem.PerformClick(), edit("btnCancel"), Typed("メモ"), Click("Cancel"))
         Assert.Equal({"番号", "名前", "備考"}, Headers(frm))
         Assert.False(frm.blChanged)
 
-        Answering(Sub() main.列の編集CToolStripMenuItem.PerformClick(), edit("btnOK"), Typed("メモ"))
+        Answering(Sub() main.列の編集CToolStripMenuItem.PerformClick(), edit("btnOK"), Typed("メモ"), Click("Cancel"))
         Assert.Equal({"備考", "メモ", "番号"}, Headers(frm))
         Assert.Equal({"彼は""元気""と言った", Nothing, "1"}, frm.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))
         Assert.True(frm.blChanged)
@@ -67,7 +68,18 @@ Public Class DialogTests
                 dlg.btnSet.PerformClick()
             End Sub)
         Assert.Equal(5, CSViewEdit.My.Settings.RecentFilesNum)
-        Assert.Null(Registry.ClassesRoot.OpenSubKey(".csv"))
+        Assert.Null(Registry.ClassesRoot.OpenSubKey(".csv").GetValue(""))
+        Assert.Null(Registry.ClassesRoot.OpenSubKey(fileType))
+
+        ' Another program's association is left as it is.
+        Registry.ClassesRoot.CreateSubKey(".csv").SetValue("", "OtherApp.csv")
+        Answering(Sub() main.設定SToolStripMenuItem.PerformClick(),
+            Sub(f)
+                Assert.False(CType(f, CSViewEdit.frmSetting).chkExtention.Checked)
+                CType(f, CSViewEdit.frmSetting).btnSet.PerformClick()
+            End Sub)
+        Assert.Equal("OtherApp.csv", Registry.ClassesRoot.OpenSubKey(".csv").GetValue(""))
+        Registry.ClassesRoot.DeleteSubKeyTree(".csv")
     End Sub
 
     <Fact>
