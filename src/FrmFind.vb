@@ -49,8 +49,11 @@ Public Class frmFind
                     End If
                 End If
             Else
+                ' With no current cell the search starts at the first cell, made current so that
+                ' CalcNextCell steps on from it.
                 iRow = 0
                 iCol = 0
+                .CurrentCell = .Item(iCol, iRow)
             End If
 
             Do
@@ -166,12 +169,12 @@ Public Class frmFind
     Private Function ReplaceCurrentCell() As Boolean
         Dim blResult As Boolean = False
 
-        ' Identical find and replace text returns False, so Replace does not advance and Replace
-        ' All counts nothing.
-        If txtFind.Text = txtAfter.Text Then Exit Function
+        ' Empty find text, or identical find and replace text, returns False, so Replace does not
+        ' advance and Replace All counts nothing.
+        If txtFind.Text = txtAfter.Text Or txtFind.Text.Length <= 0 Then Exit Function
 
         With frmOwner.DataGridView1
-            If .CurrentCell IsNot Nothing Then
+            If .CurrentCell IsNot Nothing AndAlso .CurrentCell.Value IsNot Nothing Then
                 Dim st As String
                 Dim key As String
                 st = .CurrentCell.Value

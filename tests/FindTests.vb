@@ -16,6 +16,7 @@ Public Class FindTests
 
     <Fact>
     Public Sub FindMovesToTheNextMatchDownOrUpAndAsksToWrapAtTheEnd()
+        frm.DataGridView1.CurrentCell = Nothing
         Dim dlg As CSViewEdit.frmFind = OpenFind(main.検索FToolStripMenuItem, "田")
         Assert.False(dlg.btnReplaceall.Enabled)
         dlg.btnFind.PerformClick()
@@ -70,5 +71,18 @@ Public Class FindTests
         dlg.txtAfter.Text = "佐藤"
         asked = Answering(Sub() dlg.btnReplaceall.PerformClick(), Click("OK"))
         Assert.Contains("見つかりませんでした。", asked.Single())
+        dlg.txtFind.Text = ""
+        dlg.txtAfter.Text = "x"
+        asked = Answering(Sub() dlg.btnReplaceall.PerformClick(), Click("OK"))
+        Assert.Contains("見つかりませんでした。", asked.Single())
+
+        ' Replace, with case matching, after the current cell moved to an empty cell.
+        dlg = OpenFind(main.置換RToolStripMenuItem, "佐")
+        dlg.txtAfter.Text = "X"
+        dlg.chkCaps.Checked = True
+        dlg.btnFind.PerformClick()
+        frm.DataGridView1.CurrentCell = frm.DataGridView1.Item(0, 3)
+        dlg.btnReplace.PerformClick()
+        Assert.Equal("佐藤", frm.DataGridView1.Item(1, 2).Value)
     End Sub
 End Class
