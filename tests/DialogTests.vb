@@ -3,10 +3,6 @@ Imports Microsoft.Win32
 Public Class DialogTests
     Inherits MainWindowTests
 
-    Private Function Headers(ByVal frm As CSViewEdit.Form2) As IEnumerable(Of String)
-        Return frm.DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)
-    End Function
-
     <Fact>
     Public Sub ColumnEditorAppliesMovedAddedAndDeletedColumnsOnOkOnly()
         Dim frm As CSViewEdit.Form2 = OpenSample(main, ShiftJis)

@@ -1,17 +1,13 @@
 Public Class OpenSaveTests
     Inherits MainWindowTests
 
-    Private Function DataRows(ByVal frm As CSViewEdit.Form2) As IEnumerable(Of DataGridViewRow)
-        Return frm.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
-    End Function
-
     <Fact>
     Public Sub Utf8FileWithoutTitleRowSettingLoadsEveryRowAsData()
         CSViewEdit.My.Settings.IsFirstRowTitle = False
         Dim frm As CSViewEdit.Form2 = OpenSample(main, System.Text.Encoding.UTF8)
         Assert.Equal(65001, frm.Encoding.CodePage)
         Assert.False(frm.blCsvWithTitle)
-        Assert.Equal({"1", "2", "3"}, frm.DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+        Assert.Equal({"1", "2", "3"}, Headers(frm))
         Assert.Equal("番号", frm.DataGridView1.Item(0, 0).Value)
         Assert.Equal({"1", "2", "3", "4"}, DataRows(frm).Select(Function(r) r.HeaderCell.Value))
     End Sub

@@ -94,6 +94,15 @@ Module TestHelpers
             .Invoke(c, New Object() {Message.Create(c.Handle, &H100, New IntPtr(key), IntPtr.Zero)})
     End Sub
 
+    Public Function Headers(ByVal frm As CSViewEdit.Form2) As IEnumerable(Of String)
+        Return frm.DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)
+    End Function
+
+    ''' <summary>The grid's rows without the new-row placeholder.</summary>
+    Public Function DataRows(ByVal frm As CSViewEdit.Form2) As IEnumerable(Of DataGridViewRow)
+        Return frm.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+    End Function
+
     Public Function Controls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
     End Function
